@@ -36,7 +36,7 @@ Public Class frmChm2Word
                 ' For example, C:\help\guide.chm is written as C:\help\guide.doc.
                 Dim outputFileName As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(CHMFile), System.IO.Path.GetFileNameWithoutExtension(CHMFile) & ".doc")
 
-                Me.d.DecompileAndExport(CHMFile, outputFileName)
+                Me.exporter.DecompileAndExport(CHMFile, outputFileName)
             Next
         Catch exp As Exception
             MessageBox.Show(Me, exp.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -52,10 +52,10 @@ Public Class frmChm2Word
         End If
     End Sub
 
-    Private WithEvents d As New CHM2Word_Objects.clsDecompileAndExport
+    Private WithEvents exporter As New CHM2Word_Objects.clsDecompileAndExport
 
 
-    Private Sub d_ProcessFileIntoWord(ByVal sender As Object, ByVal e As CHM2Word_Objects.ProcessFileEventArgs) Handles d.ProcessFileIntoWord
+    Private Sub exporter_ProcessFileIntoWord(ByVal sender As Object, ByVal e As CHM2Word_Objects.ProcessFileEventArgs) Handles exporter.ProcessFileIntoWord
         Me.lblMessage.Text = e.FileNumberProcessed & " : " & e.FileNameProcessed
         ' Conversion runs on the UI thread, so the label must be repainted here; without Refresh
         ' it would not update until every file is done.
